@@ -1,0 +1,76 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents C1Ribbon1 As C1.Win.C1Ribbon.C1Ribbon
+    Friend WithEvents RibbonApplicationMenu1 As C1.Win.C1Ribbon.RibbonApplicationMenu
+    Friend WithEvents RibbonConfigToolBar1 As C1.Win.C1Ribbon.RibbonConfigToolBar
+    Friend WithEvents RibbonQat1 As C1.Win.C1Ribbon.RibbonQat
+    Friend WithEvents Usuarios As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents GroupAdministracionUsuarios As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents Sistemas As C1.Win.C1Ribbon.RibbonTab
+    Public WithEvents Permisos As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents RibbonGroup3 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents Altas As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents Bajas As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton1 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents AdministracionSistemas As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents Altas1 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents Bajas1 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton21 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents GroupVistas As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonButton2 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton3 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton4 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBoxBajasUsuarios As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxBajaUsuario As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelBajaUsuarios As System.Windows.Forms.Label
+    Friend WithEvents ButtonCancelarBajaUsuario As System.Windows.Forms.Button
+    Friend WithEvents ButtonAceptarBajaUsuario As System.Windows.Forms.Button
+    Friend WithEvents AdministradorDataSet As Admin.AdministradorDataSet
+    Friend WithEvents UsuarioBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents UsuarioTableAdapter As Admin.AdministradorDataSetTableAdapters.UsuarioTableAdapter
+    Friend WithEvents RibbonTab1 As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents GroupAdministracionUsuarios1 As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents Altas2 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents Bajas2 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonButton12 As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents GroupBoxBajaGrupo As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxBajaGrupo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxActualizacionGrupo As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxActualizaGrupo As System.Windows.Forms.ComboBox
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents TextBoxActualizaGrupo As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxAltaGrupo As System.Windows.Forms.GroupBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents TextBoxNombreGrupo As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents GetNombreUsuario As Admin.GetNombreUsuario
+    Friend WithEvents UsuarioBindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents UsuarioTableAdapter1 As Admin.GetNombreUsuarioTableAdapters.UsuarioTableAdapter
+    Friend WithEvents GetNombreGrupo As Admin.GetNombreGrupo
+    Friend WithEvents GrupoBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents GrupoTableAdapter As Admin.GetNombreGrupoTableAdapters.GrupoTableAdapter
+    Friend WithEvents GroupBoxVistaUsuarioxGrupo As System.Windows.Forms.GroupBox
+    Friend WithEvents C1TrueDBGridVistaUsuariosxGrupo As C1.Win.C1TrueDBGrid.C1TrueDBGrid
+    Friend WithEvents GroupBoxAltaSistema As System.Windows.Forms.GroupBox
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents TextBoxAltaSistema As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBoxBajaSistema As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxBajaSistema As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxVistaSistemas As System.Windows.Forms.GroupBox
+
+End Class
