@@ -46,7 +46,7 @@ namespace SelloDigital
 
 		/// <summary>
 		/// Keeps every second character, starting at index 1: for SerialNumber hex "3330303031" the
-		/// result is "3001". An odd-length string drops its last character. An empty string gives
+		/// result is "30001". An odd-length string drops its last character. An empty string gives
 		/// "".
 		/// </summary>
 		private string FormatoSerieCert(string serie)

@@ -214,7 +214,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ComboBoxActualizaGrupo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxActualizaGrupo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxActualizaGrupo.SelectedIndexChanged
         TextBoxActualizaGrupo.Focus()
 
     End Sub
