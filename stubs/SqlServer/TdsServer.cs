@@ -92,8 +92,9 @@ namespace SqlServerStandIn
                     }
                 }
             }
-            catch (IOException)
+            catch (Exception)
             {
+                // A connection that breaks ends its own session only.
             }
             finally
             {
