@@ -149,20 +149,22 @@ namespace SqlServerStandIn
             using (var cmd = new SqliteCommand("SELECT parametros, cuerpo FROM __procedimientos WHERE nombre = @n", db))
             {
                 cmd.Parameters.AddWithValue("@n", nombre);
-                SqliteDataReader r;
+                SqliteDataReader r = null;
                 try
                 {
                     r = cmd.ExecuteReader();
                 }
                 catch (SqliteException)
                 {
-                    r = null;
+                    // No procedure was ever created: __procedimientos does not exist yet.
                 }
-                if (r == null || !r.Read())
-                    throw new InvalidOperationException("Could not find stored procedure '" + nombre + "'.");
-                declaracion = r.GetString(0);
-                cuerpo = r.GetString(1);
-                r.Dispose();
+                using (r)
+                {
+                    if (r == null || !r.Read())
+                        throw new InvalidOperationException("Could not find stored procedure '" + nombre + "'.");
+                    declaracion = r.GetString(0);
+                    cuerpo = r.GetString(1);
+                }
             }
             var nombres = new List<string>();
             foreach (var d in Dividir(declaracion, ','))
@@ -219,8 +221,7 @@ namespace SqlServerStandIn
                 foreach (Match p in Parametro.Matches(sql))
                 {
                     object valor;
-                    if (parametros.TryGetValue(p.Groups[1].Value, out valor) || parametros.TryGetValue("@" + p.Groups[1].Value, out valor))
-                        if (agregados.Add(p.Groups[1].Value))
+                    if (parametros.TryGetValue(p.Groups[1].Value, out valor) && agregados.Add(p.Groups[1].Value))
                             cmd.Parameters.AddWithValue("@" + p.Groups[1].Value, valor ?? DBNull.Value);
                 }
                 string primera = Regex.Match(sql, @"^\W*(\w+)").Groups[1].Value.ToUpperInvariant();

@@ -233,7 +233,7 @@ namespace SqlServerStandIn
             }
             var parametros = new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
             for (int i = 2; i < valores.Count; i++)
-                parametros[valores[i].Key] = valores[i].Value;
+                parametros[valores[i].Key.TrimStart('@')] = valores[i].Value;
             return Responder((string)valores[0].Value, parametros, true);
         }
 
@@ -263,10 +263,7 @@ namespace SqlServerStandIn
             catch (Exception ex)
             {
                 t.Error(50000, ex.Message);
-                if (rpc)
-                    t.Done(0x02, 0, 0xFE);
-                else
-                    t.Done(0x02, 0, hecho);
+                t.Done(0x02, 0, rpc ? (ushort)0xFE : hecho);
             }
             return t.Bytes();
         }
