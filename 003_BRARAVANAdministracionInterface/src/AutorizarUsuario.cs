@@ -40,7 +40,7 @@ namespace BRARAVAN.AdministracionInterface
             try
             {
                 String Query = "Select Estado_idEstado from Componente, Usuario_tiene_Componente where " +
-                               "NombreComponente=Componente_NombreComponente and NombreComponente='"+
+                               "NombreComponente=Componente_NombreComponente and Sistema_idSistema=Componente_Sistema_idSistema and NombreComponente='"+
                                Escapar(nombreObjeto) + "' and Sistema_idSistema='"+Escapar(nombreSistema)+
                                "' and Usuario_idusuario='" + Escapar(Usuario) + "'";
                 String Permisos = "";

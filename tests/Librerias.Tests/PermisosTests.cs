@@ -9,7 +9,8 @@ namespace Librerias.Tests
     {
         private static readonly string conexion = Preparar();
 
-        /// <summary>The tables of Administracion.construirBD, a user with rights 26 and 5 on two components.</summary>
+        /// <summary>The tables of Administracion.construirBD, a user with rights 26 and 5 on two components,
+        /// and 3 on a component of the same name in a second system.</summary>
         private static string Preparar()
         {
             var conexion = Servidor.NuevaBase("PruebasPermisos");
@@ -21,6 +22,9 @@ namespace Librerias.Tests
             Assert.True(admin.InsertarComponentes(new ArrayList { "Contabilidad", "Polizas", "Reportes" }, "Contabilidad", conexion));
             Assert.True(admin.InsertarUsuariotieneComponente("juan", "Polizas", 26, "Contabilidad", conexion));
             Assert.True(admin.InsertarUsuariotieneComponente("juan", "Reportes", 5, "Contabilidad", conexion));
+            Assert.True(admin.InsertarSistema("Nomina", "", conexion));
+            Assert.True(admin.InsertarComponentes(new ArrayList { "Nomina", "Reportes" }, "Nomina", conexion));
+            Assert.True(admin.InsertarUsuariotieneComponente("juan", "Reportes", 3, "Nomina", conexion));
             return conexion;
         }
 
@@ -30,7 +34,7 @@ namespace Librerias.Tests
             var permisos = new Permisos();
             Assert.True(permisos.acceso("juan", "clave", "Contabilidad", conexion));
             Assert.False(permisos.acceso("juan", "otra", "Contabilidad", conexion));
-            Assert.False(permisos.acceso("juan", "clave", "Nomina", conexion));
+            Assert.False(permisos.acceso("juan", "clave", "Ventas", conexion));
         }
 
         [Fact]
@@ -73,6 +77,23 @@ namespace Librerias.Tests
             Assert.True(permisos.Eliminar("Reportes"));
             Assert.False(permisos.Editar("Reportes"));
             Assert.False(permisos.Ejecutar("Reportes"));
+        }
+
+        [Fact]
+        public void Cada_sistema_responde_su_propia_mascara()
+        {
+            var permisos = new Permisos();
+            Assert.Equal(5, permisos.getPermisos("juan", "Reportes", "Contabilidad", conexion));
+            Assert.Equal(3, permisos.getPermisos("juan", "Reportes", "Nomina", conexion));
+
+            var contabilidad = new PermisosT();
+            contabilidad.getPermisos("juan", "Contabilidad", conexion);
+            var nomina = new PermisosT();
+            nomina.getPermisos("juan", "Nomina", conexion);
+            Assert.True(contabilidad.Imprimir("Reportes"));
+            Assert.False(contabilidad.Ejecutar("Reportes"));
+            Assert.False(nomina.Imprimir("Reportes"));
+            Assert.True(nomina.Ejecutar("Reportes"));
         }
     }
 }
