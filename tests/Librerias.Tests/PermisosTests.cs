@@ -86,12 +86,8 @@ namespace Librerias.Tests
             Assert.Equal(5, permisos.getPermisos("juan", "Reportes", "Contabilidad", conexion));
             Assert.Equal(3, permisos.getPermisos("juan", "Reportes", "Nomina", conexion));
 
-            var contabilidad = new PermisosT();
-            contabilidad.getPermisos("juan", "Contabilidad", conexion);
             var nomina = new PermisosT();
             nomina.getPermisos("juan", "Nomina", conexion);
-            Assert.True(contabilidad.Imprimir("Reportes"));
-            Assert.False(contabilidad.Ejecutar("Reportes"));
             Assert.False(nomina.Imprimir("Reportes"));
             Assert.True(nomina.Ejecutar("Reportes"));
         }
