@@ -44,12 +44,13 @@ namespace BasedeDatos
                 conn = new SqlConnection(strConnexion);
                 conn.Open();
                 command = new SqlCommand(query, conn);
-                resultReader = command.ExecuteReader();
+                resultReader = command.ExecuteReader(CommandBehavior.CloseConnection);
                 return resultReader;
             }
             catch (Exception ex)
             {
-                return resultReader;
+                conn.Close();
+                return resultReader = null;
             }
             finally
             {
@@ -68,7 +69,7 @@ namespace BasedeDatos
             }
             catch (Exception ex)
             {
-                return resultString;
+                return resultString = null;
             }
             finally
             {

@@ -22,13 +22,14 @@ namespace BRARAVAN.AdministracionInterface
                                "Usuario_idUsuario='" + Escapar(Usuario) + "' and Pasword='" + Escapar(Password) +
                                "' and Componente_Sistema_idSistema='" + Escapar(Sistema) + "'";
            
-                System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion);
-
-                while (dr.Read())
+                using (System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion))
                 {
-                    return true;
+                    while (dr.Read())
+                    {
+                        return true;
+                    }
+                    return false;
                 }
-                return false;
             }
             catch
             {
@@ -44,11 +45,12 @@ namespace BRARAVAN.AdministracionInterface
                                Escapar(nombreObjeto) + "' and Sistema_idSistema='"+Escapar(nombreSistema)+
                                "' and Usuario_idusuario='" + Escapar(Usuario) + "'";
                 String Permisos = "";
-                System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion);
-
-                while (dr.Read())
+                using (System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion))
                 {
-                    Permisos=dr.GetValue(0).ToString();
+                    while (dr.Read())
+                    {
+                        Permisos=dr.GetValue(0).ToString();
+                    }
                 }
                 return int.Parse(Permisos);
             }
@@ -123,12 +125,13 @@ namespace BRARAVAN.AdministracionInterface
                 String Query = "Select Estado_idEstado,Componente_NombreComponente from Usuario_tiene_Componente where " +
                                "Componente_Sistema_idSistema='" + Permisos.Escapar(nombreSistema) + "' and Usuario_idusuario='" + Permisos.Escapar(Usuario) + "'";
 
-                System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion);
-
-                while (dr.Read())
+                using (System.Data.SqlClient.SqlDataReader dr = objSqlserver.ExecuteQueryGetReader(Query, conexion))
                 {
-                    ListPermisos.Add(objPermisos.getPermisos(Usuario,dr.GetValue(1).ToString(),nombreSistema,conexion));
-                    ListObjetos.Add(dr.GetValue(1).ToString());
+                    while (dr.Read())
+                    {
+                        ListPermisos.Add(objPermisos.getPermisos(Usuario,dr.GetValue(1).ToString(),nombreSistema,conexion));
+                        ListObjetos.Add(dr.GetValue(1).ToString());
+                    }
                 }
 
             }

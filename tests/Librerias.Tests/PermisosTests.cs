@@ -35,6 +35,11 @@ namespace Librerias.Tests
             Assert.True(permisos.acceso("juan", "clave", "Contabilidad", conexion));
             Assert.False(permisos.acceso("juan", "otra", "Contabilidad", conexion));
             Assert.False(permisos.acceso("juan", "clave", "Ventas", conexion));
+
+            // With one pooled connection, the second call only gets it if the first gave it back.
+            var unaConexion = conexion + ";Max Pool Size=1;Connect Timeout=2";
+            Assert.True(permisos.acceso("juan", "clave", "Contabilidad", unaConexion));
+            Assert.Equal(26, permisos.getPermisos("juan", "Polizas", "Contabilidad", unaConexion));
         }
 
         [Fact]

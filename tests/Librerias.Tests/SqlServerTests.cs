@@ -63,6 +63,9 @@ namespace Librerias.Tests
             Assert.False(sql.ExecuteQuerySet("INSERT INTO NoExiste VALUES (1)", conexion));
             Assert.Empty(sql.ExecuteQueryGet("select * from NoExiste", conexion).Tables);
             Assert.False(sql.ExecuteStoreProcedure("1", "NoExiste", conexion));
+
+            Assert.Equal("1", sql.ExecuteQueryGetString("select 1", conexion));
+            Assert.Null(sql.ExecuteQueryGetString("select nombre from NoExiste", conexion));
         }
     }
 }
