@@ -35,9 +35,9 @@ Public Class Administracion
                     + Escapar(ComponetList.Item(i).ToString) + "')"
 
             If objSqlServer.ExecuteQuerySet(Query, conexion) Then
-                flag = 1
+                If flag <> -1 Then flag = 1
             Else
-                flag = 0
+                flag = -1
             End If
 
         Next
@@ -168,7 +168,7 @@ Public Class Administracion
         TablaPermisos.Columns.Add("Habilitado")
 
         Dim sqlrdataReader As SqlDataReader
-        Query = "select idGrupo,idUsuario,idSistema,NombreComponente,NombreEstado from Usuario ,Usuario_tiene_Componente ,Componente, Estado,Grupo,Sistema where Grupo_idGrupo=idGrupo and idUsuario=Usuario_idusuario and idComponente=Componente_idComponente and idEstado=Estado_idEstado and " + Identificador(filtro) + "='" + Escapar(usuario) + "'"
+        Query = "select idGrupo,idUsuario,idSistema,NombreComponente,NombreEstado from Usuario ,Usuario_tiene_Componente ,Componente, Estado,Grupo,Sistema where Grupo_idGrupo=idGrupo and idUsuario=Usuario_idusuario and NombreComponente=Componente_NombreComponente and Sistema_idSistema=Componente_Sistema_idSistema and idSistema=Sistema_idSistema and idEstado=Estado_idEstado and " + Identificador(filtro) + "='" + Escapar(usuario) + "'"
         sqlrdataReader = objSqlServer.ExecuteQueryGetReader(Query, conexion)
 
         While (sqlrdataReader.Read)

@@ -556,18 +556,18 @@ Partial Public Class Form1
             If ComboBoxPermisoUsuarios.Text = "Todos" Then
                 ' Stops at Count - 2, so the last combo entry is never written as a user. Every
                 ' other entry gets the same mask for this component.
+                Dim blnGuardado As Boolean = True
                 For intUsuarios As Integer = 0 To ComboBoxPermisoUsuarios.Items.Count - 2
 
                     Dim objRowItem As DataRowView = ComboBoxPermisoUsuarios.Items(intUsuarios)
-                    objAdministracion.InsertarUsuariotieneComponente(objRowItem.Item(0).ToString, DataGridView1.Item(0, intRenglon).Value.ToString, checkBoxActivados, ComboBoxPermisoSistema.Text, conexion)
+                    If Not objAdministracion.InsertarUsuariotieneComponente(objRowItem.Item(0).ToString, DataGridView1.Item(0, intRenglon).Value.ToString, checkBoxActivados, ComboBoxPermisoSistema.Text, conexion) Then blnGuardado = False
 
                 Next
-                ' Counts one per grid row, even when that row was written for many users. The
-                ' final comparison is against the row count, not the number of inserts.
-                contRegistros += 1
+                ' Counts one per grid row, when it was written for every user. The final
+                ' comparison is against the row count, not the number of inserts.
+                If blnGuardado Then contRegistros += 1
             Else
-                objAdministracion.InsertarUsuariotieneComponente(ComboBoxPermisoUsuarios.Text, DataGridView1.Item(0, intRenglon).Value.ToString, checkBoxActivados, ComboBoxPermisoSistema.Text, conexion)
-                contRegistros += 1
+                If objAdministracion.InsertarUsuariotieneComponente(ComboBoxPermisoUsuarios.Text, DataGridView1.Item(0, intRenglon).Value.ToString, checkBoxActivados, ComboBoxPermisoSistema.Text, conexion) Then contRegistros += 1
             End If
             ' The mask accumulates per row, so it must return to zero before the next row. Without
             ' this, rights from earlier rows would add into later ones.

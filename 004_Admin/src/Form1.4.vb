@@ -83,8 +83,9 @@ Partial Public Class Form1
                 ComboBox4.Refresh()
             End If
         End If
+        Dim lector As StreamReader = Nothing
         Try
-            Dim lector As New StreamReader(TextBox4.Text)
+            lector = New StreamReader(TextBox4.Text)
             Dim sLineaArchivo As String = ""
             Dim ArrComponentes As New ArrayList
             Dim dsComponenteAct As DataSet = objAdministracion.getComponentesSistema(ComboBox4.Text, conexion)
@@ -112,9 +113,8 @@ Partial Public Class Form1
             lector.Close()
             'Hacer el recorrido de los componentes en el archivo
             If objAdministracion.InsertarComponentes(ArrComponentes, ComboBox4.Text, conexion) = True Then
-                ' The message shows the first new component. If the list is empty at this point,
-                ' Item(0) throws and the Catch reports a file error.
-                MessageBox.Show("El Sistema" + ArrComponentes.Item(0).ToString + " fue actualizado correctamente", "Actualización de Componentes", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                ' The message names the system picked in ComboBox4.
+                MessageBox.Show("El Sistema" + ComboBox4.Text + " fue actualizado correctamente", "Actualización de Componentes", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 objDataSet = objAdministracion.GetDatos("Sistema", conexion)
                 C1TrueDBGridVistaSistemas.DataSource = objDataSet.Tables(0)
                 C1TrueDBGridVistaSistemas.Refresh()
@@ -124,6 +124,7 @@ Partial Public Class Form1
 
             End If
         Catch ex As Exception
+            If lector IsNot Nothing Then lector.Close()
             MessageBox.Show("Archivo Incorrecto", "Validación del Archivo", MessageBoxButtons.OK, MessageBoxIcon.Stop)
         End Try
     End Sub
@@ -604,17 +605,17 @@ Partial Public Class Form1
             If IsNumeric(dgvPEmpresa.Rows(i).Cells(3).Value) Then intSucursal = Val(dgvPEmpresa.Rows(i).Cells(3).Value)
             'ejecutar la sentencia de inserción de permiso
             If cmbUsuarioE.Text = "Todos" Then
+                Dim blnGuardado As Boolean = True
                 For k = 0 To cmbUsuarioE.Items.Count - 2
                     ' primer parámetro usuario, segundo empresa, tercer , cuarto sistema, , conexion
-                    objAdministracion.InsertarUsuariotieneEmpresa(DirectCast(cmbUsuarioE.Items(k), DataRowView)(0).ToString, dgvPEmpresa.Item(0, i).Value.ToString, intPermisos, cmbSistemaE.Text, intSucursal, conexion)
+                    If Not objAdministracion.InsertarUsuariotieneEmpresa(DirectCast(cmbUsuarioE.Items(k), DataRowView)(0).ToString, dgvPEmpresa.Item(0, i).Value.ToString, intPermisos, cmbSistemaE.Text, intSucursal, conexion) Then blnGuardado = False
                 Next
-                ' Counted once per grid row in both branches, however many users were written for
-                ' it, so the check below compares grid rows.
-                intRegistros += 1
+                ' Counted once per grid row in both branches, when it was written for every user,
+                ' so the check below compares grid rows.
+                If blnGuardado Then intRegistros += 1
             Else
                 'Solo para el usuario selecionado
-                objAdministracion.InsertarUsuariotieneEmpresa(cmbUsuarioE.Text, dgvPEmpresa.Item(0, i).Value.ToString, intPermisos, cmbSistemaE.Text, intSucursal, conexion)
-                intRegistros += 1
+                If objAdministracion.InsertarUsuariotieneEmpresa(cmbUsuarioE.Text, dgvPEmpresa.Item(0, i).Value.ToString, intPermisos, cmbSistemaE.Text, intSucursal, conexion) Then intRegistros += 1
             End If ' cuando solo inserta para el usuario que Desea todos
 
             intPermisos = 0

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Reflection
 Imports SqlServerStandIn
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
@@ -25,6 +27,15 @@ Friend Module Ayudante
         If compartida Is Nothing Then compartida = NuevoServidor()
         Admin.My.MySettings.Default("AdministradorConnectionString") = compartida
         Return compartida
+    End Function
+
+    ''' <summary>Una conexión a un puerto donde nadie escucha: cada sentencia falla.</summary>
+    Friend Function SinServidor() As String
+        Dim libre As New Sockets.TcpListener(IPAddress.Loopback, 0)
+        libre.Start()
+        Dim puerto As Integer = CType(libre.LocalEndpoint, IPEndPoint).Port
+        libre.Stop()
+        Return "Data Source=127.0.0.1," & puerto & ";Initial Catalog=Administrador;User ID=sa;Password=standin;Connect Timeout=1"
     End Function
 
     ''' <summary>Escribe la contraseña en LoginAdmin y pulsa Aceptar, como el usuario.</summary>
@@ -86,6 +97,7 @@ Friend Class Mensajes
 
     Private WithEvents reloj As New Timer With {.Interval = 50}
     Friend ReadOnly Titulos As New List(Of String)
+    Friend ReadOnly Textos As New List(Of String)
 
     Friend Sub New()
         reloj.Start()
@@ -95,6 +107,7 @@ Friend Class Mensajes
         For Each ventana As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If ventana.GetType().Name = "MessageBoxForm" Then
                 Titulos.Add(ventana.Text)
+                Textos.Add(CStr(ventana.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ventana)))
                 ventana.Close()
             End If
         Next

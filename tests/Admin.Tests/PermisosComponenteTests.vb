@@ -31,7 +31,7 @@ Public Class PermisosComponenteTests
         grid.Item("Agregar", 0).Value = True
         grid.Item("Ejecutar", 0).Value = True
         formulario.Button17.PerformClick()
-        Assert.Equal("Validación de Datos", mensajes.Ultimo())
+        Assert.Equal("Los datos fueron guardados satisfactoriamente", mensajes.Textos.Last())
         Assert.Equal(18, Mascara("u1", "Altas"))
         Assert.Equal(32, Mascara("u1", "Recibos"))
 
@@ -51,6 +51,13 @@ Public Class PermisosComponenteTests
             Assert.Equal(31, Mascara(usuario, "Altas"))
             Assert.Equal(31, Mascara(usuario, "Recibos"))
         Next
+        Dim estados As DataTable = administracion.GetComponenteEstadoSistema("idUsuario", "u1", Conexion()).Tables(0)
+        Assert.Equal({"Nomina,Altas,11111", "Nomina,Recibos,11111"}, estados.Rows.Cast(Of DataRow)().Select(Function(r) r("Sistema") & "," & r("Componente") & "," & r("Habilitado")).OrderBy(Function(t) t))
+
+        'Sin servidor no se guarda nada, y así se avisa.
+        formulario.getInstancia(SinServidor())
+        formulario.Button17.PerformClick()
+        Assert.Equal("Los datos no fueron guardados correctamente vuelva a intentarlo", mensajes.Textos.Last())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -48,7 +48,7 @@ Public Class PermisosEmpresaTests
         grid.Item("Ejecutar", 0).Value = True
         grid.Item("Sucursal", 0).Value = 4
         formulario.cmdGuardar.PerformClick()
-        Assert.Equal("Validación de Datos", mensajes.Ultimo())
+        Assert.Equal("Los datos fueron guardados satisfactoriamente", mensajes.Textos.Last())
         Assert.Equal(2, Permiso("t1", "Norte")("Estado_idEstado"))
         Assert.Equal(4, Permiso("t1", "Norte")("NSUCURSALEMP"))
         Assert.Equal(32, Permiso("t1", "Sur")("Estado_idEstado"))
@@ -67,6 +67,11 @@ Public Class PermisosEmpresaTests
             Assert.Equal(2, Permiso(usuario, "Norte")("Estado_idEstado"))
             Assert.Equal(2, Permiso(usuario, "Sur")("Estado_idEstado"))
         Next
+
+        'Sin servidor no se guarda nada, y así se avisa.
+        formulario.getInstancia(SinServidor())
+        formulario.cmdGuardar.PerformClick()
+        Assert.Equal("Los datos no fueron guardados correctamente vuelva a intentarlo", mensajes.Textos.Last())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
