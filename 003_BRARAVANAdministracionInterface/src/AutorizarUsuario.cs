@@ -120,6 +120,8 @@ namespace BRARAVAN.AdministracionInterface
         private List<String> ListObjetos = new List<string>();
         public void getPermisos(String Usuario,String nombreSistema, String conexion)
         {
+            ListPermisos.Clear();
+            ListObjetos.Clear();
             try
             {
                 String Query = "Select Estado_idEstado,Componente_NombreComponente from Usuario_tiene_Componente where " +
@@ -137,33 +139,34 @@ namespace BRARAVAN.AdministracionInterface
             }
             catch
             {
-                List<int> ListPermisos = new List<int>();
+                ListPermisos.Clear();
+                ListObjetos.Clear();
             }
 
         }
         public bool Eliminar(String NombreObjeto)
         {
-            return objPermisos.Eliminar(ListPermisos[ListObjetos.IndexOf(NombreObjeto)]);
+            return objPermisos.Eliminar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
 
         }
         public bool Ejecutar(String NombreObjeto)
         {
-            return objPermisos.Ejecutar(ListPermisos[ListObjetos.IndexOf(NombreObjeto)]);
+            return objPermisos.Ejecutar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
 
         }
         public bool Imprimir(String NombreObjeto)
         {
-            return objPermisos.Imprimir(ListPermisos[ListObjetos.IndexOf(NombreObjeto)]);
+            return objPermisos.Imprimir(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
 
         }
         public bool Editar(String NombreObjeto)
         {
-            return objPermisos.Editar(ListPermisos[ListObjetos.IndexOf(NombreObjeto)]);
+            return objPermisos.Editar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
 
         }
         public bool Agregar(String NombreObjeto)
         {
-            return objPermisos.Agregar(ListPermisos[ListObjetos.IndexOf(NombreObjeto)]);
+            return objPermisos.Agregar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
 
         }
     }

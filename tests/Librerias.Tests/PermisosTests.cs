@@ -82,6 +82,7 @@ namespace Librerias.Tests
             Assert.True(permisos.Eliminar("Reportes"));
             Assert.False(permisos.Editar("Reportes"));
             Assert.False(permisos.Ejecutar("Reportes"));
+            Assert.False(permisos.Agregar("Balances"));
         }
 
         [Fact]
