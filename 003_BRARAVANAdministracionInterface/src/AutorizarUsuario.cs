@@ -144,29 +144,34 @@ namespace BRARAVAN.AdministracionInterface
             }
 
         }
+        private int PermisosDe(String NombreObjeto)
+        {
+            int indice = ListObjetos.IndexOf(NombreObjeto);
+            return indice < 0 ? 0 : ListPermisos[indice];
+        }
         public bool Eliminar(String NombreObjeto)
         {
-            return objPermisos.Eliminar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
+            return objPermisos.Eliminar(PermisosDe(NombreObjeto));
 
         }
         public bool Ejecutar(String NombreObjeto)
         {
-            return objPermisos.Ejecutar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
+            return objPermisos.Ejecutar(PermisosDe(NombreObjeto));
 
         }
         public bool Imprimir(String NombreObjeto)
         {
-            return objPermisos.Imprimir(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
+            return objPermisos.Imprimir(PermisosDe(NombreObjeto));
 
         }
         public bool Editar(String NombreObjeto)
         {
-            return objPermisos.Editar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
+            return objPermisos.Editar(PermisosDe(NombreObjeto));
 
         }
         public bool Agregar(String NombreObjeto)
         {
-            return objPermisos.Agregar(ListObjetos.Contains(NombreObjeto) ? ListPermisos[ListObjetos.IndexOf(NombreObjeto)] : 0);
+            return objPermisos.Agregar(PermisosDe(NombreObjeto));
 
         }
     }
