@@ -29,7 +29,7 @@ namespace BasedeDatos
             }
             catch (Exception ex)
             {
-                return result = new DataSet();
+                return result = null;
             }
             finally
             {
@@ -92,7 +92,7 @@ namespace BasedeDatos
             }
             catch (Exception ex)
             {
-                return result = new DataSet();
+                return result = null;
             }
             finally
             {

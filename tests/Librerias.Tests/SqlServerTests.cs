@@ -58,10 +58,10 @@ namespace Librerias.Tests
         }
 
         [Fact]
-        public void Sentencia_invalida_da_falso_y_consulta_invalida_da_vacio()
+        public void Sentencia_invalida_da_falso_y_consulta_invalida_da_nulo()
         {
             Assert.False(sql.ExecuteQuerySet("INSERT INTO NoExiste VALUES (1)", conexion));
-            Assert.Empty(sql.ExecuteQueryGet("select * from NoExiste", conexion).Tables);
+            Assert.Null(sql.ExecuteQueryGet("select * from NoExiste", conexion));
             Assert.False(sql.ExecuteStoreProcedure("1", "NoExiste", conexion));
 
             Assert.Equal("1", sql.ExecuteQueryGetString("select 1", conexion));
