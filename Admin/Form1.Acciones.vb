@@ -12,7 +12,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Parte 6 dentro de Form.vb
 #Region " Control Estadistico "
 
     Private Sub RibbonButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
