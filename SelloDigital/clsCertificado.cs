@@ -30,18 +30,15 @@ namespace SelloDigital
 		/// </summary>
 		public string ObtenerSerieCert()
 		{
-			string FormatoSerieCert_Ret = FormatoSerieCert(objCert.SerialNumber);
-			return FormatoSerieCert_Ret.ToString();
+			return FormatoSerieCert(objCert.SerialNumber);
 		}
 		public string ValidFrom()
 		{
-			String ValidFrom_Ret = objCert.GetEffectiveDateString();
-			return ValidFrom_Ret.ToString();
+			return objCert.GetEffectiveDateString();
 		}
 		public string ValidTo()
 		{
-			String ValidTo_Ret = objCert.GetExpirationDateString();
-			return ValidTo_Ret.ToString();
+			return objCert.GetExpirationDateString();
 		}
 
 		/// <summary>

@@ -19,7 +19,7 @@ namespace SelloDigital
 
 
         #region Cadena Original
-        public string GenerarCadenaOriginal(string archivoXml, string backupFileLocation)
+        public string GenerarCadenaOriginal(string archivoXml, string archivoXslt)
         {
             var xslTrans = new XslTransform();
             var doc = new XmlDocument();
@@ -30,7 +30,7 @@ namespace SelloDigital
             //como parámetro en el método Transform
             XPathNavigator docNavigator = doc.CreateNavigator();
             //Cargar el XSL
-            xslTrans.Load(backupFileLocation);
+            xslTrans.Load(archivoXslt);
             //usar el XSL para convertir el XML en una Cadena Original
             var streamWriter = new StringWriter();
             xslTrans.Transform(docNavigator, null, streamWriter);
@@ -49,26 +49,23 @@ namespace SelloDigital
         {
             var byteCert = Convert.FromBase64String(cert);
             var ocert = new X509Certificate2(byteCert);
-            var serie = FormatoSerieCert(ocert.SerialNumber);
-            return serie.ToString();
+            return FormatoSerieCert(ocert.SerialNumber);
         }
 
         public string ObtenerSerieCert(string arc, string pass)
         {
             var ocert = new X509Certificate2(arc, pass);
-            var serie = FormatoSerieCert(ocert.SerialNumber);
-            return serie.ToString();
+            return FormatoSerieCert(ocert.SerialNumber);
         }
 
         private string FormatoSerieCert(string serie)
         {
             var result = "";
-            var ss = serie;
-            for (var i = 1; i < ss.Length; i = i + 2)
+            for (var i = 1; i < serie.Length; i = i + 2)
             {
-                result += ss.Substring(i, 1);
+                result += serie.Substring(i, 1);
             }
-            return (result);
+            return result;
         }
         #endregion
 
