@@ -356,7 +356,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub ButtonConfigurarPermisos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonConfigurarPermisos.Click
-        If ComboBoxPermisoSistema.Text.ToString = "" OrElse _
+        If ComboBoxPermisoSistema.Text = "" OrElse _
             ComboBoxPermisoUsuarios.Text = "" Then
             MessageBox.Show("Todos los campos son necesarios", "Datos Incompletos", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub

@@ -135,7 +135,7 @@ Partial Public Class Form1
     End Sub
     'Seleccionar los usuarios por grupos para asignar permisos para los sistemas
     Private Sub ComboBox1_SelectedIndexChanged_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim dsUsuarios As DataSet = objAdministracion.GetUsuarioGrupo(ComboBox1.Text.ToString, conexion)
+        Dim dsUsuarios As DataSet = objAdministracion.GetUsuarioGrupo(ComboBox1.Text, conexion)
         ComboBoxPermisoUsuarios.ResetText()
         If dsUsuarios.Tables(0).Rows.Count > 0 Then
             dsUsuarios.Tables(0).Rows.Add("Todos")
@@ -379,7 +379,7 @@ Partial Public Class Form1
 
     Private Sub Avanzar(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         Try
-            If e.KeyChar = Chr(13) Then
+            If e.KeyChar = Chr(Keys.Enter) Then
                 e.Handled = True
                 TextBox3.Focus()
             Else
@@ -490,14 +490,14 @@ Partial Public Class Form1
         Dim dtTable As DataTable
         Dim dtGrupo As DataRow
         Dim strPropietario As String
-        Dim dsUsuarios As DataSet = objAdministracion.GetUsuarioGrupo(cmbGrupoE.Text.ToString, conexion)
+        Dim dsUsuarios As DataSet = objAdministracion.GetUsuarioGrupo(cmbGrupoE.Text, conexion)
         ' cmbGrupoE is bound to a DataTable in RibbonButton41_Click, so its DataSource can be read
         ' back as one.
         dtTable = cmbGrupoE.DataSource
         ' Quotes are doubled so a group name containing an apostrophe stays a valid
         ' DataTable.Select filter. For example, O'Neil becomes idGrupo = 'O''Neil'.
-        If dtTable.Select("idGrupo = '" + cmbGrupoE.Text.ToString.Replace("'", "''") + "'").Count > 0 Then
-            dtGrupo = dtTable.Select("idGrupo = '" + cmbGrupoE.Text.ToString.Replace("'", "''") + "'")(0)
+        If dtTable.Select("idGrupo = '" + cmbGrupoE.Text.Replace("'", "''") + "'").Count > 0 Then
+            dtGrupo = dtTable.Select("idGrupo = '" + cmbGrupoE.Text.Replace("'", "''") + "'")(0)
             lblSucursalGpo.Text = dtGrupo("IdentEmpresas").ToString
             strPropietario = dtGrupo("ManejaSucursales").ToString
             ' Only the text "1" ticks the box. Any other value, including an empty one, clears it.
@@ -527,7 +527,7 @@ Partial Public Class Form1
         Dim chk As DataGridViewCheckBoxColumn
         Dim drUsuario As DataRowView
         ' verifica si no hay un sistema seleccionado o un usuario entonces envia un mensaje de error
-        If cmbSistemaE.Text.ToString = "" OrElse cmbUsuarioE.Text = "" Then
+        If cmbSistemaE.Text = "" OrElse cmbUsuarioE.Text = "" Then
             MessageBox.Show("Todos los campos son necesarios", "Datos Incompletos", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             For i = 0 To dgvPEmpresa.ColumnCount - 1

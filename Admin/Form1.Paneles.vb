@@ -66,10 +66,9 @@ Partial Public Class Form1
         ComboBoxGrupoUsuario.DisplayMember = objDataSet.Tables("Grupo").Columns(0).ToString
         ComboBoxGrupoUsuario.ValueMember = objDataSet.Tables("Grupo").Columns(0).ToString
 
-        ' VB names are case-insensitive, so objDataset below is the same field assigned here.
         objDataSet = objAdministracion.GetUsuarioPasswordGrupo(conexion)
 
-        C1TrueDBGridVistaUsuarios.DataSource = objDataset.Tables(0)
+        C1TrueDBGridVistaUsuarios.DataSource = objDataSet.Tables(0)
         C1TrueDBGridVistaUsuarios.Refresh()
         C1TrueDBGridVistaUsuarios.Size = New Size(228, 460)
 
@@ -124,7 +123,7 @@ Partial Public Class Form1
 
         objDataSet = objAdministracion.GetUsuarioPasswordGrupo(conexion)
 
-        C1TrueDBGridVistaUsuarios.DataSource = objDataset.Tables(0)
+        C1TrueDBGridVistaUsuarios.DataSource = objDataSet.Tables(0)
         C1TrueDBGridVistaUsuarios.Refresh()
         C1TrueDBGridVistaUsuarios.Size = New Size(228, 460)
 
@@ -179,7 +178,7 @@ Partial Public Class Form1
         ' The grid gets its own Grupo fetch. Combo boxes and grids bound to the same DataTable
         ' share one position through the form's BindingContext, so picking in one would move the
         ' other.
-        C1TrueDBGrid1.DataSource = objDataset.Tables(0)
+        C1TrueDBGrid1.DataSource = objDataSet.Tables(0)
         C1TrueDBGrid1.Refresh()
         C1TrueDBGrid1.Size = New Size(228, 460)
 
@@ -231,7 +230,7 @@ Partial Public Class Form1
         ' tables and keep separate current rows.
         objDataSet = objAdministracion.GetDatos("Grupo", conexion)
 
-        C1TrueDBGrid1.DataSource = objDataset.Tables(0)
+        C1TrueDBGrid1.DataSource = objDataSet.Tables(0)
         C1TrueDBGrid1.Refresh()
         C1TrueDBGrid1.Size = New Size(228, 460)
 
@@ -281,7 +280,7 @@ Partial Public Class Form1
 
         objDataSet = objAdministracion.GetDatos("Grupo", conexion)
 
-        C1TrueDBGrid1.DataSource = objDataset.Tables(0)
+        C1TrueDBGrid1.DataSource = objDataSet.Tables(0)
         C1TrueDBGrid1.Refresh()
         C1TrueDBGrid1.Size = New Size(228, 460)
 
@@ -361,13 +360,13 @@ Partial Public Class Form1
         ' share a binding position.
         objDataSet = objAdministracion.GetDatos("Grupo", conexion)
 
-        ComboBox1.DataSource = objDataset.Tables("Grupo")
+        ComboBox1.DataSource = objDataSet.Tables("Grupo")
         ComboBox1.DisplayMember = objDataSet.Tables("Grupo").Columns(0).ToString
         ComboBox1.ValueMember = objDataSet.Tables("Grupo").Columns(0).ToString
 
         objDataSet = objAdministracion.GetDatos("Sistema", conexion)
 
-        ComboBoxPermisoSistema.DataSource = objDataset.Tables("Sistema")
+        ComboBoxPermisoSistema.DataSource = objDataSet.Tables("Sistema")
         ComboBoxPermisoSistema.DisplayMember = objDataSet.Tables("Sistema").Columns(0).ToString
         ComboBoxPermisoSistema.ValueMember = objDataSet.Tables("Sistema").Columns(0).ToString
 
@@ -614,7 +613,7 @@ Partial Public Class Form1
         ' drop-downs above.
         objDataSet = objAdministracion.GetUsuarioPasswordGrupo(conexion)
 
-        C1TrueDBGridVistaUsuarios.DataSource = objDataset.Tables(0)
+        C1TrueDBGridVistaUsuarios.DataSource = objDataSet.Tables(0)
         C1TrueDBGridVistaUsuarios.Refresh()
         C1TrueDBGridVistaUsuarios.Size = New Size(228, 460)
 
@@ -662,7 +661,7 @@ Partial Public Class Form1
 
         objDataSet = objAdministracion.GetUsuarioPasswordGrupo(conexion)
 
-        C1TrueDBGridVistaUsuarios.DataSource = objDataset.Tables(0)
+        C1TrueDBGridVistaUsuarios.DataSource = objDataSet.Tables(0)
         C1TrueDBGridVistaUsuarios.Refresh()
         C1TrueDBGridVistaUsuarios.Size = New Size(228, 460)
 
